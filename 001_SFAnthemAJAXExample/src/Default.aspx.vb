@@ -1,0 +1,16 @@
+Imports MicroFour.StrataFrame.Data
+Imports MicroFour.StrataFrame.Tools
+Imports System.Web.UI.Page
+
+Public Class _Default1
+    Inherits ApplicationBasePage
+
+    Protected WithEvents [Default] As Global.System.Web.UI.HtmlControls.HtmlHead
+    Protected WithEvents frmDefault As Global.System.Web.UI.HtmlControls.HtmlForm
+    Protected WithEvents Calendar1 As Global.System.Web.UI.WebControls.Calendar
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+End Class
