@@ -1,0 +1,23 @@
+<%@ Page AutoEventWireup="false" Inherits="SFAnthemAJAXExample.NetflixReleasesPage" %>
+<!DOCTYPE html>
+<html>
+<head id="Chapter5" runat="server"><title>Chapter 5</title></head>
+<body>
+    <form id="frmChapterFive" runat="server">
+        <h1>Chapter 5: new releases</h1>
+        <p>
+            Existing titles from <asp:TextBox ID="txtStartDate" runat="server" /> to <asp:TextBox ID="txtEndDate" runat="server" />
+            <sf:Image ID="cmdGetExisting" runat="server" ImageUrl="~/images/blank.gif" AlternateText="Get existing titles" />
+            <sf:Image ID="imgExistingTitlesRefreshing" runat="server" ImageUrl="~/images/blank.gif" AlternateText="Loading" style="display: none" />
+        </p>
+        <p>
+            New releases feed <sf:TextBox ID="txtNetflixURL" runat="server" Columns="60" />
+            <sf:Image ID="imgRefreshNewReleases" runat="server" ImageUrl="~/images/blank.gif" AlternateText="Get new releases" Width="16" Height="16" BorderWidth="1" />
+            <sf:Image ID="imgNetFlixRefreshing" runat="server" ImageUrl="~/images/blank.gif" AlternateText="Loading" style="display: none" />
+        </p>
+        <div id="newReleases"></div>
+        <asp:Calendar ID="Calendar1" runat="server" />
+        <p><a href="Default.aspx">Home</a></p>
+    </form>
+</body>
+</html>

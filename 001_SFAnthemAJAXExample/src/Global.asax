@@ -1,0 +1,1 @@
+<%@ Application Inherits="SFAnthemAJAXExample.Global_asax" %>
