@@ -21,6 +21,7 @@ Public Class ApplicationBasePage
 
     Public Sub New()
         oYahooWrapper = New YahooWrapper()
+        oNetFlix = New NetFlix()
     End Sub
     Public Shadows Function ResolveType(ByVal TypeName As String) As System.Type Implements MicroFour.StrataFrame.Tools.ITypeResolver.ResolveType
         Return (System.Type.GetType(TypeName, False, True))

@@ -1,7 +1,32 @@
 <%@ Page AutoEventWireup="false" Inherits="SFAnthemAJAXExample.NetflixReleasesPage" %>
 <!DOCTYPE html>
 <html>
-<head id="Chapter5" runat="server"><title>Chapter 5</title></head>
+<head id="Chapter5" runat="server">
+    <title>Chapter 5</title>
+    <script type="text/javascript">
+        // Asks the page for the new releases of the feed in txtNetflixURL and lists them.
+        function LoadNetFlixNewReleases() {
+            var refreshing = document.getElementById('imgNetFlixRefreshing');
+            refreshing.style.display = '';
+            Anthem_InvokePageMethod('GetNetflixNewReleases', [document.getElementById('txtNetflixURL').value], function (result) {
+                refreshing.style.display = 'none';
+                var list = document.getElementById('newReleases');
+                var rows = result.value || [];
+                list.textContent = rows.length == 0 ? 'No new releases.' : '';
+                for (var i = 0; i < rows.length; i++) {
+                    var item = document.createElement('p');
+                    var title = document.createElement('a');
+                    title.href = rows[i].nf_link;
+                    title.textContent = rows[i].nf_title;
+                    item.appendChild(title);
+                    item.appendChild(document.createTextNode(' ' + rows[i].nf_description + ' '));
+                    item.insertAdjacentHTML('beforeend', rows[i].nf_atag);
+                    list.appendChild(item);
+                }
+            });
+        }
+    </script>
+</head>
 <body>
     <form id="frmChapterFive" runat="server">
         <h1>Chapter 5: new releases</h1>

@@ -42,6 +42,15 @@ End Sub
             Return defaultInstance
         End Get
     End Property
+    
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("http://maps.yahoo.com/traffic.rss")>  _
+    Public ReadOnly Property TrafficRSS() As String
+        Get
+            Return CType(Me("TrafficRSS"),String)
+        End Get
+    End Property
 End Class
 
 Namespace My

@@ -11,7 +11,7 @@ Public Class YahooWrapper
     Inherits SortedList
 
     Sub New()
-        Add("TrafficRSS", "http://maps.yahoo.com/traffic.rss")
+        Add("TrafficRSS", My.Settings.TrafficRSS)
     End Sub
 
 
