@@ -32,13 +32,14 @@ Public NotInheritable Class TestDatabase
     End Sub
 
     ''' <summary>Runs SQL on the test database with the sqlite3 program and returns what it prints.</summary>
-    Public Shared Function Query(ByVal sql As String) As String
+    Public Shared Function Query(ByVal sql As String, Optional ByVal key As Integer = 0) As String
         Start()
-        Return Sqlite(_File, sql)
+        Return Sqlite(_File, sql, key)
     End Function
 
-    Public Shared Function Sqlite(ByVal file As String, ByVal sql As String) As String
-        Dim info As New ProcessStartInfo("sqlite3", """" & file & """ """ & sql & """")
+    ''' <summary>Runs SQL with the sqlite3 program, the key given as the parameter @key.</summary>
+    Public Shared Function Sqlite(ByVal file As String, ByVal sql As String, Optional ByVal key As Integer = 0) As String
+        Dim info As New ProcessStartInfo("sqlite3", "-cmd "".parameter set @key " & key & """ """ & file & """ """ & sql & """")
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
         Using program As Process = Process.Start(info)
