@@ -12,7 +12,7 @@
                 refreshing.style.display = 'none';
                 var list = document.getElementById('newReleases');
                 var rows = result.value || [];
-                list.textContent = rows.length == 0 ? 'No new releases.' : '';
+                list.textContent = result.error || (rows.length == 0 ? 'No new releases.' : '');
                 for (var i = 0; i < rows.length; i++) {
                     var item = document.createElement('p');
                     var title = document.createElement('a');

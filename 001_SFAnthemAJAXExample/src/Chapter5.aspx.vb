@@ -47,7 +47,7 @@ Public Class NetflixReleasesPage
             End Using
             dt = oDs.Tables(2)
         Catch ex As Exception
-
+            Throw
         End Try
         Try
             If (Me.oNetFlix.ImportNewReleases(dt) > 0) Then
@@ -57,7 +57,7 @@ Public Class NetflixReleasesPage
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
         Return dt
     End Function

@@ -6,9 +6,9 @@ Public Class ucNameTest
         ' Registers on every load so Anthem callbacks reach this control.
         Anthem.Manager.Register(Me)
 
-        If IsPostBack Then
+        If Not IsPostBack Then
 
-            ' Only added on postback; the first render's button has no onclick.
+            ' Added on the first render; the attribute is kept in view state across postbacks.
             btnDisplay.Attributes.Add("onclick", "javascript:return ButtonClicked();")
 
         End If

@@ -11,12 +11,11 @@ Public Class CallbackTests
         For i As Integer = 0 To args.Length - 1
             values("Anthem_Arg" & i) = args(i)
         Next
-        Dim answer As Dictionary(Of String, Object) = New JavaScriptSerializer().Deserialize(Of Dictionary(Of String, Object))(Site.Post(page, values))
-        Assert.Null(answer("error"))
-        Return answer
+        Return New JavaScriptSerializer().Deserialize(Of Dictionary(Of String, Object))(Site.Post(page, values))
     End Function
 
     Private Shared Function Rows(ByVal answer As Dictionary(Of String, Object)) As List(Of Dictionary(Of String, Object))
+        Assert.Null(answer("error"))
         Dim result As New List(Of Dictionary(Of String, Object))
         For Each row As Object In CType(answer("value"), ArrayList)
             result.Add(CType(row, Dictionary(Of String, Object)))
@@ -38,8 +37,23 @@ Public Class CallbackTests
     End Sub
 
     <Fact()> _
-    Public Sub Chapter5GivesAnEmptyListForAMalformedAddress()
-        Assert.Empty(Rows(CallBack("Chapter5.aspx", "GetNetflixNewReleases", "not an address")))
+    Public Sub Chapter5ReportsAMalformedAddress()
+        Dim answer As Dictionary(Of String, Object) = CallBack("Chapter5.aspx", "GetNetflixNewReleases", "not an address")
+        Assert.Null(answer("value"))
+        Assert.StartsWith("The release feed address must be an absolute http or https URL.", CStr(answer("error")))
+    End Sub
+
+    <Fact()> _
+    Public Sub Chapter5ReportsAFailedImport()
+        Dim feed As String = Path.Combine(TestDatabase.Root, "stubs/feeds/nodescription.rss")
+        File.WriteAllText(feed, "<rss><channel><title>t</title><item><title>Plain</title><link>http://e.com/a</link><guid>a</guid><description>plain text</description></item><item><title>No description</title><link>http://e.com/b</link><guid>b</guid></item></channel></rss>")
+        Try
+            Dim answer As Dictionary(Of String, Object) = CallBack("Chapter5.aspx", "GetNetflixNewReleases", Site.Address & "feeds/nodescription.rss")
+            Assert.Null(answer("value"))
+            Assert.NotNull(answer("error"))
+        Finally
+            File.Delete(feed)
+        End Try
     End Sub
 
     <Fact()> _

@@ -22,15 +22,16 @@ Public Class PageTests
     End Sub
 
     <Fact()> _
-    Public Sub NameTestButtonGetsItsOnclickOnPostBack()
+    Public Sub NameTestButtonHasItsOnclickBeforeAndAfterPostBack()
+        Const onclick As String = "<input(?=[^>]*id=""ucNameTest1_btnDisplay"")[^>]*onclick=""javascript:return ButtonClicked\(\);"""
         Dim html As String = Site.Open("Test.aspx")
-        Assert.DoesNotContain("onclick", html)
+        Assert.Matches(onclick, html)
 
         Dim values As New NameValueCollection()
         values("ucNameTest1$txtName") = "Ann"
         values("ucNameTest1$btnDisplay") = "Display"
         html = Site.PostBack("Test.aspx", html, values)
-        Assert.Matches("<input(?=[^>]*id=""ucNameTest1_btnDisplay"")[^>]*onclick=""javascript:return ButtonClicked\(\);""", html)
+        Assert.Matches(onclick, html)
         Assert.Contains("value=""Ann""", html)
     End Sub
 
