@@ -746,20 +746,19 @@ Public Class NetFlix
         Dim SelectCommand As New SqlCommand
         ' The date bounds go in as typed parameters, not as text in the SQL. Results are ordered
         ' by title.
-        SelectCommand.CommandText = "SELECT * FROM NetFlix WHERE nf_download_date >= @StartDate AND nf_download_date <= @EndDate ORDER BY nf_title"
+        SelectCommand.CommandText = "SELECT * FROM NetFlix WHERE nf_download_date >= @StartDate AND nf_download_date < @EndDate ORDER BY nf_title"
         SelectCommand.CommandType = CommandType.Text
 
         SelectCommand.Parameters.Add("@StartDate", SqlDbType.DateTime)
         ' DateOfImport must be a date with no time part, because a time is appended before the
         ' culture-dependent string-to-DateTime conversion. A string that does not parse throws
-        ' InvalidCastException after Clear has already emptied the object. The window starts one
-        ' second after midnight, so a row stamped exactly 00:00:00 is not returned.
-        SelectCommand.Parameters("@StartDate").Value = CType(DateOfImport & " 00:00:01 AM", DateTime)
+        ' InvalidCastException after Clear has already emptied the object. The window starts at
+        ' midnight.
+        SelectCommand.Parameters("@StartDate").Value = CType(DateOfImport & " 00:00:00 AM", DateTime)
 
         SelectCommand.Parameters.Add("@EndDate", SqlDbType.DateTime)
-        ' The window ends at 11:59:59 PM, so a row stamped later within that last second is not
-        ' returned.
-        SelectCommand.Parameters("@EndDate").Value = CType(DateOfImport & " 11:59:59 PM", DateTime)
+        ' The window ends before the next midnight, so the whole last second of the day is returned.
+        SelectCommand.Parameters("@EndDate").Value = CType(DateOfImport & " 00:00:00 AM", DateTime).AddDays(1)
 
         ' *** Get a DataTable with the selectcommand.
         Return Me.GetDataTable(SelectCommand)

@@ -57,6 +57,11 @@ Public Class YahooWrapper
         dt.Columns.Add("severity")
         dt.Columns.Add("category")
 
+        ' Coordinates of an earlier call are dropped, so keys "1".."n" match this call's rows.
+        Dim trafficRSS As Object = Me.Item("TrafficRSS")
+        Me.Clear()
+        Me.Add("TrafficRSS", trafficRSS)
+
         'loop through the rows of the datatable that analyzes and splits the weird <link>
         For Each linksRow In linkRowDT.Rows
             ' Tables(2) must hold the title, description, severity, category and link columns,
@@ -69,8 +74,7 @@ Public Class YahooWrapper
 
             'Get the link row and split. Yahoo does a weird thing andppends all the meta data in a 'link' tag
             Dim urlList As String() = linksRow.Item("link").ToString.Split("&")
-            ' Counts from 1 on each call. On a second call with the same instance, keys
-            ' repeat, so those Adds throw and are swallowed, and the earlier coordinates stay.
+            ' Counts from 1 on each call.
             counter = counter + 1
 
             'Loop through the urllist in the link tag and set that datarows values
