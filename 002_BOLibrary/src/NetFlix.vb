@@ -382,8 +382,7 @@ Public Class NetFlix
     End Function
 
     Protected Overrides Function CreateNewFieldSecurityEventArgs(ByVal Field As System.Enum, ByVal CustomField As String, ByVal PermissionKey As String, ByVal Perm As PermissionInfo) As CheckFieldSecurityEventArgsBase
-        Dim e As New CheckFieldSecurityEventArgs(Of NetFlixFieldNames)(Field, CustomField, PermissionKey, Perm)
-        Return e
+        Return New CheckFieldSecurityEventArgs(Of NetFlixFieldNames)(Field, CustomField, PermissionKey, Perm)
     End Function
 
     ''' <summary>
@@ -809,21 +808,19 @@ Public Class NetFlix
             NewRow()
             Dim strNRDescriptionSplit() As String
             Dim strNRDescription As String
-            ' Feed columns are read by position: 0 is the title, 1 is the link, and 3 is the
-            ' markup. A DBNull here throws outside the Try blocks, so it ends the whole import
-            ' after NewRow has already run.
-            strNRDescription = CStr(row(3))
-            strNRDescriptionSplit = New String(5) {}
+            ' Feed columns are read by position (NetFlixNR). A DBNull here throws outside the Try
+            ' blocks, so it ends the whole import after NewRow has already run.
+            strNRDescription = CStr(row(NetFlixNR.Description))
             ' Every ">" starts a new piece, so the helpers below depend on the position of each
-            ' piece. The six-slot array assigned above is replaced here.
+            ' piece.
             strNRDescriptionSplit = strNRDescription.Split(CChar(">"))
 
             Try
                 '
                 ' Set the fields
                 '               
-                nf_title = CStr(row(0))
-                nf_link = CStr(row(1))
+                nf_title = CStr(row(NetFlixNR.Title))
+                nf_link = CStr(row(NetFlixNR.Link))
                 nf_description = GetNRDescription(strNRDescriptionSplit)
                 nf_atag = GetNRATAG(strNRDescriptionSplit)
                 nf_item_id = GetNRUniqueID(strNRDescriptionSplit)
@@ -853,7 +850,7 @@ Public Class NetFlix
 
         ' The imported rows are sorted by title, the same order GetNewReleases returns.
         Sort = "nf_title"
-        Return CInt(Count)
+        Return Count
 
     End Function
 
@@ -861,31 +858,22 @@ Public Class NetFlix
         ' Only the fifth piece is used, so the description is the text between the fourth and
         ' fifth ">". For example, "a>b>c>d>e>f" gives "e". Any text after a fifth ">" is dropped,
         ' and fewer than five pieces throws.
-        Dim Desc As String = NRDescItems(4)
-        Return Desc
+        Return NRDescItems(4)
     End Function
     Protected Function GetNRATAG(ByVal NRDescItems() As String) As String
-        Dim ATAG As String = ""
         ' Split removed the ">" characters, so they are added back after each of the first three
         ' pieces. For example, "a>b>c>d>e" gives "a>b>c>". At least three pieces are needed, or
         ' this throws.
-        ATAG = NRDescItems(0) & ">" & NRDescItems(1) & ">" & NRDescItems(2) & ">"
-        Return ATAG
+        Return NRDescItems(0) & ">" & NRDescItems(1) & ">" & NRDescItems(2) & ">"
     End Function
     Protected Function GetNRUniqueID(ByVal NRDescItems() As String) As Integer
-        Dim NRDid As Integer
-
-        Dim strNrLinkItems(6) As String
-        ' The parts come only from Split. The seven-slot array declared above does not limit or
-        ' pad them.
+        Dim strNrLinkItems() As String
         strNrLinkItems = NRDescItems(0).Split(CChar("/"))
         ' The id is taken from the first ">"-separated piece: it is split on "/", the sixth part
         ' (index 5) loses its last two characters, and the rest must be digits. For example, a
         ' sixth part of "12345xy" gives 12345. Fewer than six parts, a part shorter than two
         ' characters, or non-numeric text throws, and ImportNewReleases then drops the row.
-        NRDid = CType(strNrLinkItems(5).Substring(0, (strNrLinkItems(5).Length - 2)), Int32)
-
-        Return NRDid
+        Return CType(strNrLinkItems(5).Substring(0, (strNrLinkItems(5).Length - 2)), Int32)
     End Function
 #End Region
 
