@@ -313,7 +313,7 @@ Public Class OrderItems
       Return CInt(CurrentRow("orit_pk"))
     End Get
     Set(ByVal Value As Integer)
-      CurrentRow("orit_pk") = CType(Value, Int32)
+      CurrentRow("orit_pk") = Value
     End Set
   End Property
 
@@ -329,7 +329,7 @@ Public Class OrderItems
       Return CInt(CurrentRow("orit_or_pk"))
     End Get
     Set(ByVal Value As Integer)
-      CurrentRow("orit_or_pk") = CType(Value, Int32)
+      CurrentRow("orit_or_pk") = Value
     End Set
   End Property
 
@@ -345,7 +345,7 @@ Public Class OrderItems
       Return CInt(CurrentRow("orit_prod_pk"))
     End Get
     Set(ByVal Value As Integer)
-      CurrentRow("orit_prod_pk") = CType(Value, Int32)
+      CurrentRow("orit_prod_pk") = Value
     End Set
   End Property
 
@@ -361,7 +361,7 @@ Public Class OrderItems
       Return CDbl(CurrentRow("orit_Quantity"))
     End Get
     Set(ByVal Value As Double)
-      CurrentRow("orit_Quantity") = CType(Value, Double)
+      CurrentRow("orit_Quantity") = Value
     End Set
   End Property
 
@@ -377,7 +377,7 @@ Public Class OrderItems
       Return CDate(CurrentRow("orit_Created"))
     End Get
     Set(ByVal Value As Date)
-      CurrentRow("orit_Created") = CType(Value, DateTime)
+      CurrentRow("orit_Created") = Value
     End Set
   End Property
 
@@ -393,7 +393,7 @@ Public Class OrderItems
       Return CInt(CurrentRow("orit_Version"))
     End Get
     Set(ByVal Value As Integer)
-      CurrentRow("orit_Version") = CType(Value, Int32)
+      CurrentRow("orit_Version") = Value
     End Set
   End Property
 
@@ -499,13 +499,13 @@ Public Class OrderItems
     ' This dictionary has seven entries, one more than the others, because CUSTOM_FIELD has an
     ' enum entry but no column.
     _FieldEnums = New MicroFour.StrataFrame.Business.BusinessLayerFieldEnumDictionary(7)
-    _FieldEnums.Add("orit_pk", CType(OrderItems.OrderItemsFieldNames.orit_pk, System.Enum))
-    _FieldEnums.Add("orit_or_pk", CType(OrderItems.OrderItemsFieldNames.orit_or_pk, System.Enum))
-    _FieldEnums.Add("orit_prod_pk", CType(OrderItems.OrderItemsFieldNames.orit_prod_pk, System.Enum))
-    _FieldEnums.Add("orit_Quantity", CType(OrderItems.OrderItemsFieldNames.orit_Quantity, System.Enum))
-    _FieldEnums.Add("orit_Created", CType(OrderItems.OrderItemsFieldNames.orit_Created, System.Enum))
-    _FieldEnums.Add("orit_Version", CType(OrderItems.OrderItemsFieldNames.orit_Version, System.Enum))
-    _FieldEnums.Add("CUSTOM_FIELD", CType(OrderItems.OrderItemsFieldNames.CUSTOM_FIELD, System.Enum))
+    _FieldEnums.Add("orit_pk", OrderItems.OrderItemsFieldNames.orit_pk)
+    _FieldEnums.Add("orit_or_pk", OrderItems.OrderItemsFieldNames.orit_or_pk)
+    _FieldEnums.Add("orit_prod_pk", OrderItems.OrderItemsFieldNames.orit_prod_pk)
+    _FieldEnums.Add("orit_Quantity", OrderItems.OrderItemsFieldNames.orit_Quantity)
+    _FieldEnums.Add("orit_Created", OrderItems.OrderItemsFieldNames.orit_Created)
+    _FieldEnums.Add("orit_Version", OrderItems.OrderItemsFieldNames.orit_Version)
+    _FieldEnums.Add("CUSTOM_FIELD", OrderItems.OrderItemsFieldNames.CUSTOM_FIELD)
 
     ' Every column here is numeric or a date, and each gets length 0.
     _FieldLengths = New System.Collections.Generic.Dictionary(Of String, Integer)(6)
