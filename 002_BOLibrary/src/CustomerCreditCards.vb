@@ -638,14 +638,14 @@ Public Class CustomerCreditCards
 		_FieldLengths.Add("cc_Version", 0)
 		'build native db types
 		_FieldNativeDbTypes = New Generic.Dictionary(Of String, Integer)(8)
-		_FieldNativeDbTypes.Add("cc_pk", 8)
-		_FieldNativeDbTypes.Add("cc_cust_pk", 8)
-		_FieldNativeDbTypes.Add("cc_NameOnCard", 22)
-		_FieldNativeDbTypes.Add("cc_CardNumber", 12)
-		_FieldNativeDbTypes.Add("cc_Expiration", 4)
-		_FieldNativeDbTypes.Add("cc_VerificationCode", 22)
-		_FieldNativeDbTypes.Add("cc_Created", 4)
-		_FieldNativeDbTypes.Add("cc_Version", 8)
+		_FieldNativeDbTypes.Add("cc_pk", SqlDbType.Int)
+		_FieldNativeDbTypes.Add("cc_cust_pk", SqlDbType.Int)
+		_FieldNativeDbTypes.Add("cc_NameOnCard", SqlDbType.VarChar)
+		_FieldNativeDbTypes.Add("cc_CardNumber", SqlDbType.NVarChar)
+		_FieldNativeDbTypes.Add("cc_Expiration", SqlDbType.DateTime)
+		_FieldNativeDbTypes.Add("cc_VerificationCode", SqlDbType.VarChar)
+		_FieldNativeDbTypes.Add("cc_Created", SqlDbType.DateTime)
+		_FieldNativeDbTypes.Add("cc_Version", SqlDbType.Int)
 		'permission key list
 		_FieldPermissionKeys = New Generic.Dictionary(Of String, String)(8)
 	End Sub

@@ -654,16 +654,16 @@ Public Class CustomerNotes
         _FieldLengths.Add("cn_Created", 0)
         _FieldLengths.Add("cn_Version", 0)
 
-        ' Columns of the same DbType share a number: 8 for the Int32 columns, 22 for the
-        ' AnsiString ones, 4 for the DateTime one. A new column should copy the number used by its
-        ' DbType.
+        ' Columns of the same DbType share a SqlDbType: Int for the Int32 columns, VarChar for the
+        ' AnsiString ones, DateTime for the DateTime one. A new column should copy the SqlDbType
+        ' used by its DbType.
         _FieldNativeDbTypes = New Generic.Dictionary(Of String, Integer)(6)
-        _FieldNativeDbTypes.Add("cn_pk", 8)
-        _FieldNativeDbTypes.Add("cn_cust_pk", 8)
-        _FieldNativeDbTypes.Add("cn_Subject", 22)
-        _FieldNativeDbTypes.Add("cn_Note", 22)
-        _FieldNativeDbTypes.Add("cn_Created", 4)
-        _FieldNativeDbTypes.Add("cn_Version", 8)
+        _FieldNativeDbTypes.Add("cn_pk", System.Data.SqlDbType.Int)
+        _FieldNativeDbTypes.Add("cn_cust_pk", System.Data.SqlDbType.Int)
+        _FieldNativeDbTypes.Add("cn_Subject", System.Data.SqlDbType.VarChar)
+        _FieldNativeDbTypes.Add("cn_Note", System.Data.SqlDbType.VarChar)
+        _FieldNativeDbTypes.Add("cn_Created", System.Data.SqlDbType.DateTime)
+        _FieldNativeDbTypes.Add("cn_Version", System.Data.SqlDbType.Int)
 
         ' Left empty, so no field has a permission key mapped.
         _FieldPermissionKeys = New Generic.Dictionary(Of String, String)(6)

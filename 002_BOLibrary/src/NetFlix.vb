@@ -660,14 +660,14 @@ Public Class NetFlix
         _FieldLengths.Add("nf_atag", 200)
        
         _FieldNativeDbTypes = New Dictionary(Of String, Int32)(8)
-        _FieldNativeDbTypes.Add("nf_id", 8)
-        _FieldNativeDbTypes.Add("nf_title", 12)
-        _FieldNativeDbTypes.Add("nf_link", 12)
-        _FieldNativeDbTypes.Add("nf_description", 12)
-        _FieldNativeDbTypes.Add("nf_item_id", 8)
-        _FieldNativeDbTypes.Add("nf_download_date", 4)
-        _FieldNativeDbTypes.Add("nf_favorite", 2)
-        _FieldNativeDbTypes.Add("nf_atag", 12)
+        _FieldNativeDbTypes.Add("nf_id", SqlDbType.Int)
+        _FieldNativeDbTypes.Add("nf_title", SqlDbType.NVarChar)
+        _FieldNativeDbTypes.Add("nf_link", SqlDbType.NVarChar)
+        _FieldNativeDbTypes.Add("nf_description", SqlDbType.NVarChar)
+        _FieldNativeDbTypes.Add("nf_item_id", SqlDbType.Int)
+        _FieldNativeDbTypes.Add("nf_download_date", SqlDbType.DateTime)
+        _FieldNativeDbTypes.Add("nf_favorite", SqlDbType.Bit)
+        _FieldNativeDbTypes.Add("nf_atag", SqlDbType.NVarChar)
 
         ' The dictionary is left empty, so no field has a permission key.
         _FieldPermissionKeys = New Dictionary(Of String, String)(8)

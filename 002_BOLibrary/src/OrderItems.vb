@@ -516,15 +516,15 @@ Public Class OrderItems
     _FieldLengths.Add("orit_Created", 0)
     _FieldLengths.Add("orit_Version", 0)
 
-    ' Each field gets one number here, and every Int32 field gets the same one. A new column needs
+    ' Each field gets one SqlDbType here, and every Int32 field gets the same one. A new column needs
     ' an entry here as well.
     _FieldNativeDbTypes = New System.Collections.Generic.Dictionary(Of String, Integer)(6)
-    _FieldNativeDbTypes.Add("orit_pk", 8)
-    _FieldNativeDbTypes.Add("orit_or_pk", 8)
-    _FieldNativeDbTypes.Add("orit_prod_pk", 8)
-    _FieldNativeDbTypes.Add("orit_Quantity", 6)
-    _FieldNativeDbTypes.Add("orit_Created", 4)
-    _FieldNativeDbTypes.Add("orit_Version", 8)
+    _FieldNativeDbTypes.Add("orit_pk", System.Data.SqlDbType.Int)
+    _FieldNativeDbTypes.Add("orit_or_pk", System.Data.SqlDbType.Int)
+    _FieldNativeDbTypes.Add("orit_prod_pk", System.Data.SqlDbType.Int)
+    _FieldNativeDbTypes.Add("orit_Quantity", System.Data.SqlDbType.Float)
+    _FieldNativeDbTypes.Add("orit_Created", System.Data.SqlDbType.DateTime)
+    _FieldNativeDbTypes.Add("orit_Version", System.Data.SqlDbType.Int)
 
     ' Left empty, so no field is mapped to a permission key.
     _FieldPermissionKeys = New System.Collections.Generic.Dictionary(Of String, String)(6)

@@ -76,11 +76,11 @@ Partial Public Class Orders
         _FieldLengths.Add("or_Version", 0)
 
         _FieldNativeDbTypes = New System.Collections.Generic.Dictionary(Of String, Integer)(5)
-        _FieldNativeDbTypes.Add("or_pk", 8)
-        _FieldNativeDbTypes.Add("or_cust_pk", 8)
-        _FieldNativeDbTypes.Add("or_ponumber", 12)
-        _FieldNativeDbTypes.Add("or_Created", 4)
-        _FieldNativeDbTypes.Add("or_Version", 8)
+        _FieldNativeDbTypes.Add("or_pk", System.Data.SqlDbType.Int)
+        _FieldNativeDbTypes.Add("or_cust_pk", System.Data.SqlDbType.Int)
+        _FieldNativeDbTypes.Add("or_ponumber", System.Data.SqlDbType.NVarChar)
+        _FieldNativeDbTypes.Add("or_Created", System.Data.SqlDbType.DateTime)
+        _FieldNativeDbTypes.Add("or_Version", System.Data.SqlDbType.Int)
 
         ' No keys are added, so no field maps to a permission key here.
         _FieldPermissionKeys = New System.Collections.Generic.Dictionary(Of String, String)(5)

@@ -722,17 +722,17 @@ Public Class Products
 		_FieldLengths.Add("prod_Created", 0)
 		_FieldLengths.Add("prod_Version", 0)
 
-		' Kept as the framework's integers. Both Int32 fields share the same value, 8.
+		' Both Int32 fields share the same SqlDbType, Int.
 		_FieldNativeDbTypes = New Dictionary(Of String, Integer)(9)
-		_FieldNativeDbTypes.Add("prod_pk", 8)
-		_FieldNativeDbTypes.Add("prod_SKU", 22)
-		_FieldNativeDbTypes.Add("prod_Name", 12)
-		_FieldNativeDbTypes.Add("prod_Desc", 12)
-		_FieldNativeDbTypes.Add("prod_Price", 9)
-		_FieldNativeDbTypes.Add("prod_Image", 21)
-		_FieldNativeDbTypes.Add("prod_IsActive", 2)
-		_FieldNativeDbTypes.Add("prod_Created", 4)
-		_FieldNativeDbTypes.Add("prod_Version", 8)
+		_FieldNativeDbTypes.Add("prod_pk", System.Data.SqlDbType.Int)
+		_FieldNativeDbTypes.Add("prod_SKU", System.Data.SqlDbType.VarChar)
+		_FieldNativeDbTypes.Add("prod_Name", System.Data.SqlDbType.NVarChar)
+		_FieldNativeDbTypes.Add("prod_Desc", System.Data.SqlDbType.NVarChar)
+		_FieldNativeDbTypes.Add("prod_Price", System.Data.SqlDbType.Money)
+		_FieldNativeDbTypes.Add("prod_Image", System.Data.SqlDbType.VarBinary)
+		_FieldNativeDbTypes.Add("prod_IsActive", System.Data.SqlDbType.Bit)
+		_FieldNativeDbTypes.Add("prod_Created", System.Data.SqlDbType.DateTime)
+		_FieldNativeDbTypes.Add("prod_Version", System.Data.SqlDbType.Int)
 
 		' Created empty, so no field maps to a permission key.
 		_FieldPermissionKeys = New Dictionary(Of String, String)(9)
