@@ -1471,10 +1471,10 @@ Public Class Customers
 		Dim dt As New DataTable
 		Dim CheckLastNameOnly As Boolean
 		Dim lname, Fname As String
-		Dim arrCustomers() As String
+		Dim arrNameParts() As String
 		' Only the comma separates the pieces, so spaces around each name stay in them until the
 		' Trim calls.
-		Dim arrName() As Char = {","c}
+		Dim arrSeparators() As Char = {","c}
 
 		Dim cmd As New SqlClient.SqlCommand
 		CheckLastNameOnly = False
@@ -1483,18 +1483,17 @@ Public Class Customers
 		If CustomerName.Contains(",") Then
 			lname = String.Empty
 			Fname = String.Empty
-			ReDim arrCustomers(1)
 			'remove all unnecesary spaces
-			arrCustomers = CustomerName.Split(arrName)
+			arrNameParts = CustomerName.Split(arrSeparators)
 
-			If arrCustomers.Length = 1 Then
+			If arrNameParts.Length = 1 Then
 				CheckLastNameOnly = True
 			Else
 				' Only the first two comma-separated pieces are read, so "Smith, Jo, Jr" searches
 				' for last name Smith and first name Jo. With ", Jo" the last name is empty, and
 				' its pattern "%" matches every last name.
-				lname = arrCustomers(0).Trim
-				Fname = arrCustomers(1).Trim
+				lname = arrNameParts(0).Trim
+				Fname = arrNameParts(1).Trim
 				' A trailing comma, as in "Smith," or "Smith, ", leaves an empty first name. That
 				' case falls through to the last-name-only query below.
 				If Fname = "" Then   'No First name just last
@@ -1522,7 +1521,7 @@ Public Class Customers
 					dt = MyBase.GetDataTable(cmd)
 
 				End If    ' If Fname = "" Then
-			End If    'arrCustomers.Length = 1 Then
+			End If    'arrNameParts.Length = 1 Then
 		Else
 			CheckLastNameOnly = True
 		End If	'  If CustomerName.Contains(",") Then

@@ -30,7 +30,7 @@ Public Class YahooWrapper
         Dim dt As New DataTable
         Dim linkRowDT As New DataTable
         Dim linksRow As DataRow
-        Dim linksRow2 As DataRow
+        Dim mapRow As DataRow
         Dim ds As New DataSet
         Dim counter As Integer = 0
 
@@ -66,11 +66,11 @@ Public Class YahooWrapper
         For Each linksRow In linkRowDT.Rows
             ' Tables(2) must hold the title, description, severity, category and link columns,
             ' because they are read by name and a missing one throws.
-            linksRow2 = dt.NewRow
-            linksRow2.Item("title") = linksRow.Item("title")
-            linksRow2.Item("description") = linksRow.Item("description")
-            linksRow2.Item("severity") = linksRow.Item("severity")
-            linksRow2.Item("category") = linksRow.Item("category")
+            mapRow = dt.NewRow
+            mapRow.Item("title") = linksRow.Item("title")
+            mapRow.Item("description") = linksRow.Item("description")
+            mapRow.Item("severity") = linksRow.Item("severity")
+            mapRow.Item("category") = linksRow.Item("category")
 
             'Get the link row and split. Yahoo does a weird thing andppends all the meta data in a 'link' tag
             Dim urlList As String() = linksRow.Item("link").ToString.Split("&")
@@ -84,26 +84,26 @@ Public Class YahooWrapper
                 ' first and second '='.
                 If urlListItem.IndexOf("mlt=") > -1 Then
                     Dim lat As String() = urlListItem.Split("=")
-                    linksRow2.Item("latitude") = lat(1)
+                    mapRow.Item("latitude") = lat(1)
                 End If
 
                 If urlListItem.IndexOf("mln=") > -1 Then
                     Dim lon As String() = urlListItem.Split("=")
-                    linksRow2.Item("longitude") = lon(1)
+                    mapRow.Item("longitude") = lon(1)
                 End If
             Next
             ' When the link has no coordinates, the entry becomes ", " because DBNull.ToString
             ' is empty.
             Try
                 'Add the coordinates to the list
-                Me.Add(counter.ToString, linksRow2.Item("latitude").ToString + ", " + linksRow2.Item("longitude").ToString)
+                Me.Add(counter.ToString, mapRow.Item("latitude").ToString + ", " + mapRow.Item("longitude").ToString)
             Catch ex As Exception
 
 
             End Try
 
             ' The row is added even when latitude or longitude was never found.
-            dt.Rows.Add(linksRow2)
+            dt.Rows.Add(mapRow)
         Next
 
         Return dt
