@@ -5,7 +5,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 ROOT=$PWD
-SITE=$ROOT/001_SFAnthemAJAXExample/src
+SITE=$ROOT/SFAnthemAJAXExample/src
 RUN=$ROOT/.run
 
 dotnet build "$SITE/SFAnthemAJAXExample.vbproj"

@@ -32,7 +32,7 @@ Public Class CallbackTests
         Assert.Equal("A lighthouse keeper finds a message in a bottle.", harbor("nf_description"))
         Assert.Equal("<a href=""http://movies.example.com/Movie/The_Quiet_Harbor/70081234""><img src=""http://127.0.0.1:8090/images/blank.gif""/></a>", harbor("nf_atag"))
         Assert.Contains(releases, Function(r) CStr(r("nf_title")) = "Midnight Express Lane")
-        Assert.Equal(harbor("nf_id").ToString(), TestDatabase.Sqlite(Path.Combine(TestDatabase.Root, "001_SFAnthemAJAXExample/src/App_Data/StrataFrameSample.db"), _
+        Assert.Equal(harbor("nf_id").ToString(), TestDatabase.Sqlite(Path.Combine(TestDatabase.Root, "SFAnthemAJAXExample/src/App_Data/StrataFrameSample.db"), _
             "SELECT nf_id FROM NetFlix WHERE nf_id = @key AND nf_title = 'The Quiet Harbor' AND nf_item_id = 7008123", CInt(harbor("nf_id"))))
     End Sub
 

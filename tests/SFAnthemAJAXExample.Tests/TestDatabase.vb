@@ -12,7 +12,7 @@ Public NotInheritable Class TestDatabase
     Public Shared ReadOnly Property Root() As String
         Get
             Dim folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-            Do Until Directory.Exists(Path.Combine(folder.FullName, "001_SFAnthemAJAXExample"))
+            Do Until Directory.Exists(Path.Combine(folder.FullName, "SFAnthemAJAXExample"))
                 folder = folder.Parent
             Loop
             Return folder.FullName
@@ -25,7 +25,7 @@ Public NotInheritable Class TestDatabase
             Dim folder As String = Path.Combine(Path.GetTempPath(), "sfanthem-" & Guid.NewGuid().ToString("N"))
             Directory.CreateDirectory(folder)
             _File = Path.Combine(folder, "StrataFrameSample.db")
-            Sqlite(_File, ".read '" & Path.Combine(Root, "001_SFAnthemAJAXExample/src/App_Data/StrataFrameSample.sql") & "'")
+            Sqlite(_File, ".read '" & Path.Combine(Root, "SFAnthemAJAXExample/src/App_Data/StrataFrameSample.sql") & "'")
             AppDomain.CurrentDomain.SetData("DataDirectory", folder)
             Call New SFAnthemAJAXExample.Global_asax().Application_Start(Nothing, EventArgs.Empty)
         End SyncLock
